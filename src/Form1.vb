@@ -31,12 +31,12 @@ Partial Public Class Form1
     Private CountDownTimeLeft As Integer
     Private Payouts(10) As NumericUpDown
 
-    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (ByRef AppName As String) As Boolean
+    Private Declare Ansi Function DapiStart Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef AppName As String) As Boolean
     Private Declare Ansi Function DapiStop Lib "vzdapi.dll" () As Integer
     Private Declare Ansi Function DapiIsVZThere Lib "vzdapi.dll" () As Boolean
-    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
-    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (ByRef txt As String, ByVal Timeout As Integer) As Boolean
-    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (ByRef Avatar As String, ByRef txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiGetText Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
+    Private Declare Ansi Function DapiSpeak Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
+    Private Declare Ansi Function DapiESP Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef Avatar As String, <MarshalAs(UnmanagedType.LPStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
 
 #Region " Windows Form Designer generated code "
 
