@@ -1,0 +1,63 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each test plays in a folder of its own with a chat file of its own for the chat client's
+''' stand-in, and makes and shows Form1 as the program does. Every message box that opens is
+''' answered with Answer, and its text is kept in Boxes, so no test waits on one.
+''' </summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "mixnmatch-" + Guid.NewGuid().ToString("N"))
+    Protected ReadOnly ChatFile As String = Path.Combine(Folder, "chat.txt")
+    Protected ReadOnly Boxes As New List(Of String)
+    Protected Answer As DialogResult = DialogResult.Yes
+    Private WithEvents BoxCloser As New Timer With {.Interval = 50}
+
+    Protected Sub New()
+        Directory.CreateDirectory(Folder)
+        Directory.SetCurrentDirectory(Folder)
+        File.WriteAllText(ChatFile, "Chat window opened" + vbLf)
+        Environment.SetEnvironmentVariable("DAPI_CHAT", ChatFile)
+        Environment.SetEnvironmentVariable("DAPI_AVATAR", "Hoster")
+        ' Form1 keeps the game in Shared fields; each test starts from a program just started.
+        Form1.hostname = "Unknown"
+        Form1.RoundNumber = 0
+        Form1.TBAN = 1
+        For Each Table As Array In New Array() {Form1.MacroArray, Form1.AlreadyWon, Form1.myarround, Form1.myarround2, Form1.myarrday, Form1.myarrday2, Form1.myarrmonth, Form1.myarrmonth2, Form1.GetText, Form1.GetTextPick, Form1.RoundNames, Form1.RoundPick}
+            Array.Clear(Table, 0, Table.Length)
+        Next
+        BoxCloser.Start()
+    End Sub
+
+    ''' <summary>A new Form1, shown (Form1_Load runs), talking with the shortest delay.</summary>
+    Protected Function ShowForm1() As Form1
+        Dim Form As New Form1()
+        Form.Show()
+        Form.delay_num.SelectedIndex = 0
+        Return Form
+    End Function
+
+    Protected Function Chat() As String
+        Return File.ReadAllText(ChatFile)
+    End Function
+
+    Private Sub BoxCloser_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles BoxCloser.Tick
+        For Each Box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Box.GetType().Name = "MessageBoxForm" AndAlso Box.DialogResult = DialogResult.None Then
+                Boxes.Add(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                Box.DialogResult = Answer
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BoxCloser.Dispose()
+        For Each Window As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Window.Dispose()
+        Next
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        Directory.Delete(Folder, True)
+    End Sub
+
+End Class
