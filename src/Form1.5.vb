@@ -177,6 +177,7 @@ Partial Public Class Form1
         Me.RTB_Temp.TabIndex = 46
         Me.RTB_Temp.TabStop = false
         Me.RTB_Temp.Text = "Temp Rich Text Box"
+        Me.RTB_Temp.WordWrap = false
         '
         'Group_regular
         '
@@ -401,6 +402,7 @@ Partial Public Class Form1
         Me.RTB_Points.Size = New System.Drawing.Size(72, 64)
         Me.RTB_Points.TabIndex = 8
         Me.RTB_Points.Text = ""
+        Me.RTB_Points.WordWrap = false
         '
         'GroupBox_Macro
         '
@@ -1295,6 +1297,7 @@ Partial Public Class Form1
         Me.RTB_FileTemp.TabIndex = 46
         Me.RTB_FileTemp.TabStop = false
         Me.RTB_FileTemp.Text = "RTB_FileTemp"
+        Me.RTB_FileTemp.WordWrap = false
         '
         'Label_RoundNumber
         '

@@ -64,7 +64,7 @@ Partial Public Class Form1
         Dim Aendpos As Integer
         Dim i As Integer
         If filename = "" Then filename = recoverpath + "\MixnMatchHost.hsf"
-        RTB_Temp.LoadFile(filename, RichTextBoxStreamType.PlainText)
+        RTB_Temp.Text = File.ReadAllText(filename)
         For i = 1 To 10
             ' The key includes its leading vbLf and trailing " = ". This makes "PayOuts1" match
             ' only its own line and not "PayOuts10".
@@ -223,7 +223,7 @@ Partial Public Class Form1
         Dim FindstringWeek As Integer
         RTB_Points.Clear()
         If filename <> "" Then
-            RTB_Points.LoadFile(filename, RichTextBoxStreamType.PlainText)
+            RTB_Points.Text = File.ReadAllText(filename)
 
             Findstring = InStr(1, RTB_Points.Text, "============Round Points===============")
             FindstringDay = InStr(1, RTB_Points.Text, "============Daily Points===============")

@@ -324,7 +324,7 @@ Partial Public Class Form1
         End If
 
         'Load Hoster Backup into Temp RTB_file
-        RTB_FileTemp.LoadFile(recoverpath + "\MixnMatchHost.hbu", RichTextBoxStreamType.PlainText)
+        RTB_FileTemp.Text = File.ReadAllText(recoverpath + "\MixnMatchHost.hbu")
         'Load Listview from RTB_FileTemp
         Dim x, y, StopPoint, ComaPoint, ListEndPoint As Integer
         Dim LoopCounter As Integer
