@@ -18,7 +18,7 @@ Partial Public Class Form1
         Dim n1 As Integer
         Dim TheOne As String
         Dim SendAnswer As String
-        Dim WarnOnce As Boolean = False
+        Dim WarnOnce As Boolean = RoundNumber > NUD_CloseAtRound.Value And NUD_CloseAtRound.Value > 0
 
         If Not DapiIsVZThere() Then
             MsgBox("VZones is not running")
