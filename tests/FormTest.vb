@@ -52,6 +52,17 @@ Public MustInherit Class FormTest
         File.AppendAllText(ChatFile, "ESP from " + Player + ": " + Text + vbLf)
     End Sub
 
+    ''' <summary>A started game that Alice and Bob have joined with their numbers.</summary>
+    Protected Function StartWithAliceAndBob() As Form1
+        Dim Form = ShowForm1()
+        Form.NUD_Countdown.Value = 0
+        Form.Button_Start.PerformClick()
+        Whisper("Alice", "123456")
+        Whisper("Bob", "654321")
+        Form.Button_GetPicks.PerformClick()
+        Return Form
+    End Function
+
     ''' <summary>Gives a table points the way the host does: its view button, a name, Add.</summary>
     Protected Sub AddPoints(ByVal Form As Form1, ByVal View As Button, ByVal Player As String, ByVal Points As Integer)
         View.PerformClick()

@@ -11,11 +11,7 @@ Public Class GameTests
 
     ''' <summary>Round 1 played by Alice and Bob, round 2 started, Alice has sent her numbers.</summary>
     Private Function RoundTwoWithoutBob() As Form1
-        Dim Form = ShowForm1()
-        Form.NUD_Countdown.Value = 0
-        Form.Button_Start.PerformClick()
-        Whisper("Alice", "123456")
-        Whisper("Bob", "654321")
+        Dim Form = StartWithAliceAndBob()
         Form.Button_Check.PerformClick()
         Form.Button_NextRound.PerformClick()
         Form.Button_NextRound.PerformClick()

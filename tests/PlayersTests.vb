@@ -2,15 +2,6 @@
 Public Class PlayersTests
     Inherits FormTest
 
-    Private Function StartWithAliceAndBob() As Form1
-        Dim Form = ShowForm1()
-        Form.Button_Start.PerformClick()
-        Whisper("Alice", "123456")
-        Whisper("Bob", "654321")
-        Form.Button_GetPicks.PerformClick()
-        Return Form
-    End Function
-
     <Fact>
     Public Sub ListTopSpeaksTheShownTablesTopPlayersWithTiesAtTheCut()
         Dim Form = ShowForm1()

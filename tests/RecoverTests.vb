@@ -4,12 +4,7 @@ Public Class RecoverTests
 
     <Fact>
     Public Sub RecoverBringsBackPlayersRoundNextRoundAndPoints()
-        Dim Form = ShowForm1()
-        Form.NUD_Countdown.Value = 0
-        Form.Button_Start.PerformClick()
-        Whisper("Alice", "123456")
-        Whisper("Bob", "654321")
-        Form.Button_GetPicks.PerformClick()
+        Dim Form = StartWithAliceAndBob()
         Form.Button_Check.PerformClick()
         Form.Button_NextRound.PerformClick()
         AddPoints(Form, Form.Button_pointsday, "Carl", 4)
