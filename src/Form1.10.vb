@@ -538,8 +538,8 @@ Partial Public Class Form1
                         'so find a spare element in Form1.myarround
                         ListLoc = (Array.IndexOf(Form1.myarround, Nothing))
                         If ListLoc = -1 Then
-                            ReDim Form1.myarrday(Form1.myarround.Length + 5)
-                            ReDim Form1.myarrday2(Form1.myarround2.Length + 5)
+                            ReDim Preserve Form1.myarround(Form1.myarround.Length + 5)
+                            ReDim Preserve Form1.myarround2(Form1.myarround2.Length + 5)
                             ListLoc = (Array.IndexOf(Form1.myarround, Nothing))
                         End If
 
@@ -568,8 +568,8 @@ Partial Public Class Form1
 
                         ListLoc = (Array.IndexOf(Form1.myarround, Nothing))
                         If ListLoc = -1 Then
-                            ReDim Form1.myarrday(Form1.myarround.Length + 5)
-                            ReDim Form1.myarrday2(Form1.myarround2.Length + 5)
+                            ReDim Preserve Form1.myarround(Form1.myarround.Length + 5)
+                            ReDim Preserve Form1.myarround2(Form1.myarround2.Length + 5)
                             ListLoc = (Array.IndexOf(Form1.myarround, Nothing))
 
                         End If

@@ -51,8 +51,8 @@ Partial Public Class Form1
                     If Temp > 0 Then m = Temp + 1
                 Loop
 
-                ' The loop ends when m becomes 0, either because no further private message is
-                ' found or because no line feed follows the last one.
+                ' The loop ends when no further private message is found (m becomes 0) or when
+                ' the last one runs to the end of the log.
                 Do While ((m < RTB_Temp.TextLength) And (m > 0))
                     Temp = InStr(m, RTB_Temp.Text, vbLf + "ESP from ")
 
@@ -69,7 +69,8 @@ Partial Public Class Form1
                         End If
                         TheOne = Mid(RTB_Temp.Text, Temp + 9, n1 - Temp - 9)
                         m = InStr(n1, RTB_Temp.Text, vbLf)
-                        Answer = MakeNumber(Mid(RTB_Temp.Text, n1 + 2, m - n1 - 2))
+                        If m < 1 Then m = RTB_Temp.TextLength + 1
+                        Answer = MakeNumber(Mid(RTB_Temp.Text, n1 + 2, Math.Max(m - n1 - 2, 0)))
 
                         If ValidNumbers(Answer) Then
                             ' The whole log is reread on every check, so the later log is searched

@@ -446,6 +446,11 @@ skip:
             Else
                 ' find holdeer in day array 
                 getpos = (Array.IndexOf(myarrday, Nothing))
+                If getpos = -1 Then
+                    ReDim Preserve myarrday(myarrday.Length + 5)
+                    ReDim Preserve myarrday2(myarrday2.Length + 5)
+                    getpos = (Array.IndexOf(myarrday, Nothing))
+                End If
                 myarrday.SetValue((tb_pointsmanual.Text), getpos)
                 ' get the point value 
                 getvalue = (myarround2.GetValue(i))

@@ -248,9 +248,10 @@ Partial Public Class Form1
                     z = y
                     While z < x
                         z = InStr(y + 1, RTB_Temp.Text, vbLf, CompareMethod.Binary)
+                        If z < 1 Then z = RTB_Temp.TextLength + 1
                         If z < x Then y = z
                     End While
-                    z = InStr(y, RTB_Temp.Text, ": ", CompareMethod.Binary)
+                    z = InStr(y + 1, RTB_Temp.Text, ": ", CompareMethod.Binary)
                     ' Takes the text from the start of that line up to ": ". For "...\nBob: *
                     ' Mix'n'Match ..." this gives "Bob".
                     hostname = Mid(RTB_Temp.Text, y + 1, z - y - 1)

@@ -65,8 +65,10 @@ Partial Public Class Form1
                     ' NOW WE KNOW THE START OF THE LINE AT ESPlength & THE : AT ColonPos
                     NameAvie = Mid(RTB_Temp.Text, ESPlength + 9, ColonPos - ESPlength - 9)
                     FirstLine = InStr(ColonPos, RTB_Temp.Text, vbLf) ' FINDS THE RETURN CHARACTER AT THE END OF THE LINE
-                    ESPName = Mid(RTB_Temp.Text, ColonPos + 2, FirstLine - ColonPos - 2) ' TEXT BETWEEN THE : AND THE RETURN
-                    PickNumber = MakeNumber(ESPName)
+                    If FirstLine < 1 Then FirstLine = RTB_Temp.TextLength + 1 ' THE LAST LINE HAS NO RETURN
+                    ESPName = Mid(RTB_Temp.Text, ColonPos + 2, Math.Max(FirstLine - ColonPos - 2, 0)) ' TEXT BETWEEN THE : AND THE RETURN
+                    ' Digits too many for an Integer are out of range like any number over 100.
+                    PickNumber = Math.Min(Val(MakeNumber(ESPName)), 101)
 
 
                     If PickNumber > 0 And PickNumber < 101 Then

@@ -54,6 +54,16 @@ Public Class GameTests
     End Sub
 
     <Fact>
+    Public Sub StartReadsTheHostFromALogonOnTheChatsFirstLine()
+        File.WriteAllText(ChatFile, "")
+        Dim Form = ShowForm1()
+        Form.Button_Start.PerformClick()
+
+        Assert.Equal("Hoster", Form1.hostname)
+        Assert.Equal("Round 1 of 15", Form.Label_RoundNumber.Text)
+    End Sub
+
+    <Fact>
     Public Sub WithoutTheChatClientStartSaysSoAndStaysOn()
         File.Delete(ChatFile)
         Dim Form = ShowForm1()
@@ -96,6 +106,21 @@ Public Class GameTests
         Assert.Equal(1, Times("ESP to Carl: Numbers Accepted - 654321"))
         Assert.Equal({"Alice 213456", "Carl 654321"}, Form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(Item) Item.Text + " " + Item.SubItems(1).Text))
         Assert.Equal("2 of 2 Answered", Form.Label_PlayersAnswered.Text)
+    End Sub
+
+    <Theory>
+    <InlineData("ESP from Carl: 654321", "2 of 2 Answered")>
+    <InlineData("ESP from Carl 654321" + vbLf, "1 of 1 Answered")>
+    Public Sub GetPlayersNumbersReadsALastWhisperWithoutLineFeedOrColon(ByVal Last As String, ByVal Answered As String)
+        Dim Form = ShowForm1()
+        Form.Button_Start.PerformClick()
+        Whisper("Alice", "123456")
+        File.AppendAllText(ChatFile, Last)
+
+        Form.Button_GetPicks.PerformClick()
+
+        Assert.Equal(Answered, Form.Label_PlayersAnswered.Text)
+        Assert.Contains("ESP to Alice: Numbers Accepted - 123456", Chat())
     End Sub
 
     <Fact>
@@ -175,6 +200,23 @@ Public Class GameTests
         Assert.Equal(20, Form1.Total_Day)
         Assert.Equal(4, Form.CB_Pointsround.Items.Count)
         Assert.Contains("Hoster: The Hosts numbers were - " + Host + vbLf, Chat())
+    End Sub
+
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub PaysIntoAFullRoundTableByGrowingItAndKeepsTheDay(ByVal AllScore As Boolean)
+        Dim Form = SixPlayersOfLengthThree()
+        Form.RB_AllScore.Checked = AllScore
+        DialogFile = Path.Combine(Folder, "full.hps")
+        File.WriteAllText(DialogFile, "============Round Points===============" + vbLf + String.Concat(Enumerable.Range(0, 501).Select(Function(Player) "R" & Player & " = 1" + vbLf)) +
+                          "============Daily Points===============" + vbLf + "Dave = 4" + vbLf + "===========Monthly Points==============" + vbLf)
+        Form.Button_Loadpoints.PerformClick()
+
+        Form.Button_NextRound.PerformClick()
+
+        Assert.Equal(If(AllScore, 511, 507), Form1.Total_Round)
+        Assert.Equal(Form1.Total_Round + 4, Form1.Total_Day)
     End Sub
 
     <Fact>

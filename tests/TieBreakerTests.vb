@@ -70,6 +70,18 @@ Public Class TieBreakerTests
         Assert.False(Form.GB_TieBreaker.Enabled)
     End Sub
 
+    <Theory>
+    <InlineData("ESP from Alice: 40", "Alice - 40")>
+    <InlineData("ESP from Alice 40" + vbLf, "")>
+    Public Sub GetPicsReadsALastWhisperWithoutLineFeedOrColon(ByVal Last As String, ByVal Shown As String)
+        Dim Form = TieBreakerStarted()
+        File.AppendAllText(ChatFile, Last)
+
+        Form.Button_GetNumbers.PerformClick()
+
+        Assert.Equal(Shown, String.Join(vbLf, Lines(Form.RTB_TieBreaker.Text)))
+    End Sub
+
     <Fact>
     Public Sub ATakenNumberIsRefusedAndAChangedPickIsTaken()
         Dim Form = TieBreakerStarted()
