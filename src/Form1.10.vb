@@ -1,18 +1,18 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private p As DateTime
-    Private q As DateTime
-    Private r As DateTime
-    Private s As DateTime
-    Private t As DateTime
-    Private u As DateTime
-    Private ak As DateTime
-    Private al As DateTime
-    Private am As DateTime
-    Private an As DateTime
-    Private ao As DateTime
-    Private ap As DateTime
+    Private TopPlayersPauseStart As DateTime
+    Private NoneHoldersPauseStart As DateTime
+    Private PlayersListPauseStart As DateTime
+    Private NextRoundPauseStart As DateTime
+    Private PickPauseStart As DateTime
+    Private AskPauseStart As DateTime
+    Private TopPlayersPauseEnd As DateTime
+    Private NoneHoldersPauseEnd As DateTime
+    Private PlayersListPauseEnd As DateTime
+    Private NextRoundPauseEnd As DateTime
+    Private PickPauseEnd As DateTime
+    Private AskPauseEnd As DateTime
 
 #Region "Auto Number Games"
 #End Region
@@ -29,7 +29,7 @@ Partial Public Class Form1
         Dim x As Integer
         Dim myword As String
 
-        p = Now
+        TopPlayersPauseStart = Now
 
         'find out if we are showing basic or full display
         If (MI_ViewBasic.Checked = True Or Me.Button_pointsday.Enabled = False) Then
@@ -43,30 +43,30 @@ Partial Public Class Form1
             myword = "The Top " & NUD_ListTopPlayers.Value.ToString & " Players for this month are"
             DapiSpeak(myword, 5000)
         End If
-        ak = Now
-        mydiff = ak.Subtract(p)
+        TopPlayersPauseEnd = Now
+        mydiff = TopPlayersPauseEnd.Subtract(TopPlayersPauseStart)
 
         ' Busy-waits until interval ms have passed since the announcement started, so each spoken
         ' line is spaced out. This blocks the UI thread, which is why the form is disabled around
         ' it.
         Do Until mydiff.TotalMilliseconds >= interval
-            ak = Now
-            mydiff = ak.Subtract(p)
+            TopPlayersPauseEnd = Now
+            mydiff = TopPlayersPauseEnd.Subtract(TopPlayersPauseStart)
         Loop
 
         Do While cnt < NUD_ListTopPlayers.Value And i < TBArray(x).Length
             ' Empty slots are skipped without counting toward the limit.
             If TBArray(x).GetValue(i) = Nothing Then
             Else
-                p = Now
+                TopPlayersPauseStart = Now
                 myword = TBArray(x).GetValue(i).ToString & " - " & TBArray2(x).GetValue(i).ToString
                 DapiSpeak(myword, 5000)
-                ak = Now
-                mydiff = ak.Subtract(p)
+                TopPlayersPauseEnd = Now
+                mydiff = TopPlayersPauseEnd.Subtract(TopPlayersPauseStart)
 
                 Do Until mydiff.TotalMilliseconds >= interval
-                    ak = Now
-                    mydiff = ak.Subtract(p)
+                    TopPlayersPauseEnd = Now
+                    mydiff = TopPlayersPauseEnd.Subtract(TopPlayersPauseStart)
                 Loop
                 cnt += 1
             End If
@@ -138,18 +138,18 @@ Partial Public Class Form1
             ' An empty pick column marks a player who has not sent numbers this round.
             If Me.ListView1.Items(ppp).SubItems(1).Text = "" Then
                 allok = False
-                q = Now
+                NoneHoldersPauseStart = Now
                 Dim myeditword, myword As String
                 myword = Me.ListView1.Items(ppp).SubItems(0).Text
                 myeditword = "I have not yet received your Numbers for this round, Please send them in now"
                 DapiESP(myword, myeditword, 5000)
                 Me.ListView1.Items(ppp).SubItems(0).Text = myword
                 Dim mydiff As TimeSpan
-                al = Now
-                mydiff = al.Subtract(q)
+                NoneHoldersPauseEnd = Now
+                mydiff = NoneHoldersPauseEnd.Subtract(NoneHoldersPauseStart)
                 Do Until mydiff.TotalMilliseconds >= interval
-                    al = Now
-                    mydiff = al.Subtract(q)
+                    NoneHoldersPauseEnd = Now
+                    mydiff = NoneHoldersPauseEnd.Subtract(NoneHoldersPauseStart)
                 Loop
 
             End If
@@ -215,7 +215,7 @@ Partial Public Class Form1
 
         Me.Enabled = False
 
-        r = Now
+        PlayersListPauseStart = Now
 
         If ListView1.Items.Count = 0 Then
             Dim myword As String
@@ -230,25 +230,25 @@ Partial Public Class Form1
             myword = "There are " & ListView1.Items.Count.ToString & " Players on the list :-"
             DapiSpeak(myword, 5000)
         End If
-        am = Now
+        PlayersListPauseEnd = Now
         Dim mydiff As TimeSpan
-        mydiff = am.Subtract(r)
+        mydiff = PlayersListPauseEnd.Subtract(PlayersListPauseStart)
         Do Until mydiff.TotalMilliseconds >= interval
-            am = Now
-            mydiff = am.Subtract(r)
+            PlayersListPauseEnd = Now
+            mydiff = PlayersListPauseEnd.Subtract(PlayersListPauseStart)
         Loop
 
         For d = 0 To Me.ListView1.Items.Count - 1
-            r = Now
+            PlayersListPauseStart = Now
             curren = ListView1.Items(d).SubItems(0)
             Dim myword As String = curren.Text
             DapiSpeak(myword, 5000)
             curren.Text = myword
-            am = Now
-            mydiff = am.Subtract(r)
+            PlayersListPauseEnd = Now
+            mydiff = PlayersListPauseEnd.Subtract(PlayersListPauseStart)
             Do Until mydiff.TotalMilliseconds >= interval
-                am = Now
-                mydiff = am.Subtract(r)
+                PlayersListPauseEnd = Now
+                mydiff = PlayersListPauseEnd.Subtract(PlayersListPauseStart)
             Loop
         Next
 
@@ -347,28 +347,28 @@ Partial Public Class Form1
 
         Dim d As Integer
 
-        s = Now
+        NextRoundPauseStart = Now
         Dim myword As String = "Starting round " & RoundNumber.ToString & " of " & NUD_NumberOfRounds.Value.ToString
         DapiSpeak(myword, 5000)
-        an = Now
+        NextRoundPauseEnd = Now
         Dim mydiff As TimeSpan
 
-        mydiff = an.Subtract(s)
+        mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
         Do Until mydiff.TotalMilliseconds >= interval
-            an = Now
-            mydiff = an.Subtract(s)
+            NextRoundPauseEnd = Now
+            mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
         Loop
-        s = Now
+        NextRoundPauseStart = Now
         myword = " * Please ESP me your string of " & Me.NUD_LengthofString.Value.ToString & " numbers now * "
         DapiSpeak(myword, 5000)
-        an = Now
-        mydiff = an.Subtract(s)
+        NextRoundPauseEnd = Now
+        mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
         Do Until mydiff.TotalMilliseconds >= interval
-            an = Now
-            mydiff = an.Subtract(s)
+            NextRoundPauseEnd = Now
+            mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
         Loop
 
-        s = Now
+        NextRoundPauseStart = Now
         If Me.RB_AllScore.Checked = True Then
             myword = " * Every match will score points * "
             DapiSpeak(myword, 5000)
@@ -376,43 +376,43 @@ Partial Public Class Form1
             myword = " * Only the best match will score points * "
             DapiSpeak(myword, 5000)
         End If
-        an = Now
-        mydiff = an.Subtract(s)
+        NextRoundPauseEnd = Now
+        mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
         Do Until mydiff.TotalMilliseconds >= interval
-            an = Now
-            mydiff = an.Subtract(s)
+            NextRoundPauseEnd = Now
+            mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
         Loop
 
         ' A CloseAtRound of 0 means the game never closes, so none of these announcements apply.
         If (RoundNumber > Me.NUD_CloseAtRound.Value And Me.NUD_CloseAtRound.Value > 0) Then
-            s = Now
+            NextRoundPauseStart = Now
             myword = " * Game is closed to new players * "
             DapiSpeak(myword, 5000)
-            an = Now
-            mydiff = an.Subtract(s)
+            NextRoundPauseEnd = Now
+            mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
             Do Until mydiff.TotalMilliseconds >= interval
-                an = Now
-                mydiff = an.Subtract(s)
+                NextRoundPauseEnd = Now
+                mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
             Loop
         ElseIf (RoundNumber = Me.NUD_CloseAtRound.Value) Then
-            s = Now
+            NextRoundPauseStart = Now
             myword = " * Game will closed to new players this round* "
             DapiSpeak(myword, 5000)
-            an = Now
-            mydiff = an.Subtract(s)
+            NextRoundPauseEnd = Now
+            mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
             Do Until mydiff.TotalMilliseconds >= interval
-                an = Now
-                mydiff = an.Subtract(s)
+                NextRoundPauseEnd = Now
+                mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
             Loop
         ElseIf Me.NUD_CloseAtRound.Value > 0 Then
-            s = Now
+            NextRoundPauseStart = Now
             myword = " * Game will closed to new players at round " & NUD_CloseAtRound.Value.ToString & " * "
             DapiSpeak(myword, 5000)
-            an = Now
-            mydiff = an.Subtract(s)
+            NextRoundPauseEnd = Now
+            mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
             Do Until mydiff.TotalMilliseconds >= interval
-                an = Now
-                mydiff = an.Subtract(s)
+                NextRoundPauseEnd = Now
+                mydiff = NextRoundPauseEnd.Subtract(NextRoundPauseStart)
             Loop
         End If
 
@@ -496,17 +496,17 @@ Partial Public Class Form1
 
             RunBackup()
 
-            t = Now
+            PickPauseStart = Now
 
             Dim myword As String = "The Hosts numbers were - " & myhostnumbers.ToString
             DapiSpeak(myword, 5000)
 
-            ao = Now
+            PickPauseEnd = Now
 
-            mydiff = ao.Subtract(t)
+            mydiff = PickPauseEnd.Subtract(PickPauseStart)
             While mydiff.TotalMilliseconds < interval
-                ao = Now
-                mydiff = ao.Subtract(t)
+                PickPauseEnd = Now
+                mydiff = PickPauseEnd.Subtract(PickPauseStart)
             End While
 
             myword = "No one matched the Hosts numbers at all"
@@ -588,31 +588,31 @@ Partial Public Class Form1
 
             RunBackup()
 
-            t = Now
+            PickPauseStart = Now
 
             Dim myword As String = "The Hosts numbers were - " & myhostnumbers.ToString
             DapiSpeak(myword, 5000)
 
-            ao = Now
+            PickPauseEnd = Now
 
-            mydiff = ao.Subtract(t)
+            mydiff = PickPauseEnd.Subtract(PickPauseStart)
             While mydiff.TotalMilliseconds < interval
-                ao = Now
-                mydiff = ao.Subtract(t)
+                PickPauseEnd = Now
+                mydiff = PickPauseEnd.Subtract(PickPauseStart)
             End While
 
-            t = Now
+            PickPauseStart = Now
 
             ' highestmatch is 1-10 here. 20 was handled above.
             myword = "The Best match this round was - " & returnMatch(highestmatch).ToString
             DapiSpeak(myword, 5000)
 
-            ao = Now
+            PickPauseEnd = Now
 
-            mydiff = ao.Subtract(t)
+            mydiff = PickPauseEnd.Subtract(PickPauseStart)
             While mydiff.TotalMilliseconds < interval
-                ao = Now
-                mydiff = ao.Subtract(t)
+                PickPauseEnd = Now
+                mydiff = PickPauseEnd.Subtract(PickPauseStart)
             End While
 
             Dim curren As ListViewItem.ListViewSubItem
@@ -623,34 +623,34 @@ Partial Public Class Form1
                 mymatchnum = ListView1.Items(d).SubItems(2).Text
                 If mymatchnum = highestmatch Then
                     'esp their name
-                    t = Now
+                    PickPauseStart = Now
                     curren = ListView1.Items(d).SubItems(0)
                     myword = curren.Text
                     DapiSpeak(myword, 5000)
                     curren.Text = myword
 
-                    ao = Now
-                    mydiff = ao.Subtract(t)
+                    PickPauseEnd = Now
+                    mydiff = PickPauseEnd.Subtract(PickPauseStart)
                     While mydiff.TotalMilliseconds < interval
-                        ao = Now
-                        mydiff = ao.Subtract(t)
+                        PickPauseEnd = Now
+                        mydiff = PickPauseEnd.Subtract(PickPauseStart)
                     End While
 
                 End If
 
             Next
 
-            t = Now
+            PickPauseStart = Now
 
             myword = " * End of List * "
             DapiSpeak(myword, 5000)
 
-            ao = Now
+            PickPauseEnd = Now
 
-            mydiff = ao.Subtract(t)
+            mydiff = PickPauseEnd.Subtract(PickPauseStart)
             Do While mydiff.TotalMilliseconds < interval
-                ao = Now
-                mydiff = ao.Subtract(t)
+                PickPauseEnd = Now
+                mydiff = PickPauseEnd.Subtract(PickPauseStart)
             Loop
 
         End If
@@ -724,21 +724,21 @@ Partial Public Class Form1
     Private Sub Button_AskForNumbers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_AskForNumbers.Click
 
         Me.Button_AskForNumbers.Enabled = False
-        u = Now
+        AskPauseStart = Now
         Dim myword As String = "We are currently at round " & RoundNumber.ToString & " of " & Me.NUD_NumberOfRounds.Value.ToString
         DapiSpeak(myword, 5000)
         myword = " * Please ESP me your string of " & Me.NUD_LengthofString.Value.ToString & " numbers now * "
         DapiSpeak(myword, 5000)
-        ap = Now
+        AskPauseEnd = Now
 
         Dim mydiff As TimeSpan
-        mydiff = ap.Subtract(u)
+        mydiff = AskPauseEnd.Subtract(AskPauseStart)
         Do Until mydiff.TotalMilliseconds >= interval
-            ap = Now
-            mydiff = ap.Subtract(u)
+            AskPauseEnd = Now
+            mydiff = AskPauseEnd.Subtract(AskPauseStart)
         Loop
 
-        u = Now
+        AskPauseStart = Now
         If Me.RB_AllScore.Checked = True Then
             myword = " * Every match will score points * "
             DapiSpeak(myword, 5000)
@@ -746,12 +746,12 @@ Partial Public Class Form1
             myword = " * Only the best match will score points * "
             DapiSpeak(myword, 5000)
         End If
-        ap = Now
+        AskPauseEnd = Now
 
-        mydiff = ap.Subtract(u)
+        mydiff = AskPauseEnd.Subtract(AskPauseStart)
         Do Until mydiff.TotalMilliseconds >= interval
-            ap = Now
-            mydiff = ap.Subtract(u)
+            AskPauseEnd = Now
+            mydiff = AskPauseEnd.Subtract(AskPauseStart)
         Loop
         Me.Button_AskForNumbers.Enabled = True
     End Sub

@@ -1,12 +1,11 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private a As DateTime
-    Private n As DateTime
-    Private v As DateTime
-    Private w As DateTime
-    Private aq As DateTime
-    Private ar As DateTime
+    Private ReminderPauseStart As DateTime
+    Private RegsPauseStart As DateTime
+    Private CheckPauseStart As DateTime
+    Private RegsPauseEnd As DateTime
+    Private CheckPauseEnd As DateTime
 
     Private Function GetRegs()
         Dim Answer As String
@@ -93,13 +92,13 @@ Partial Public Class Form1
                                 ' Waits until interval milliseconds have passed since the send
                                 ' began, which spaces out chat messages. The wait blocks the UI
                                 ' thread.
-                                v = Now
+                                RegsPauseStart = Now
                                 DapiESP(TheOne, "Numbers Accepted - " + Answer.ToString, 5000)
-                                aq = Now
-                                K = aq.Subtract(v)
+                                RegsPauseEnd = Now
+                                K = RegsPauseEnd.Subtract(RegsPauseStart)
                                 Do While K.TotalMilliseconds < interval
-                                    aq = Now
-                                    K = aq.Subtract(v)
+                                    RegsPauseEnd = Now
+                                    K = RegsPauseEnd.Subtract(RegsPauseStart)
                                 Loop
                             Else
                                 ' Replies once only: the refusal is sent only if no earlier
@@ -107,13 +106,13 @@ Partial Public Class Form1
                                 If InStr(n1, RTB_Temp.Text, vbLf + "ESP to " + TheOne + ": Im sorry, Regs are closed to new players") = 0 Then
                                     If InStr(n1, RTB_Temp.Text, vbLf + "ESP to " + TheOne + ": Numbers Accepted - " + Answer.ToString) = 0 Then
                                         If InStr(n1, RTB_Temp.Text, vbLf + hostname + ": " + TheOne + " has been removed from the list") = 0 Then
-                                            v = Now
+                                            RegsPauseStart = Now
                                             DapiESP(TheOne, "Im sorry, Regs are closed to new players", 5000)
-                                            aq = Now
-                                            K = aq.Subtract(v)
+                                            RegsPauseEnd = Now
+                                            K = RegsPauseEnd.Subtract(RegsPauseStart)
                                             Do While K.TotalMilliseconds < interval
-                                                aq = Now
-                                                K = aq.Subtract(v)
+                                                RegsPauseEnd = Now
+                                                K = RegsPauseEnd.Subtract(RegsPauseStart)
                                             Loop
                                         End If
                                     End If
@@ -124,13 +123,13 @@ Partial Public Class Form1
                                 If InStr(n1, RTB_Temp.Text, vbLf + "ESP to " + TheOne + ": Im sorry, Regs are closed to new players") = 0 Then
                                     If InStr(n1, RTB_Temp.Text, vbLf + "ESP to " + TheOne + ": Numbers Accepted - " + Answer.ToString) = 0 Then
                                         If InStr(n1, RTB_Temp.Text, vbLf + hostname + ": " + TheOne + " has been removed from the list") = 0 Then
-                                            v = Now
+                                            RegsPauseStart = Now
                                             DapiESP(TheOne, "Im sorry, Regs are closed to new players", 5000)
-                                            aq = Now
-                                            K = aq.Subtract(v)
+                                            RegsPauseEnd = Now
+                                            K = RegsPauseEnd.Subtract(RegsPauseStart)
                                             Do While K.TotalMilliseconds < interval
-                                                aq = Now
-                                                K = aq.Subtract(v)
+                                                RegsPauseEnd = Now
+                                                K = RegsPauseEnd.Subtract(RegsPauseStart)
                                             Loop
                                         End If
                                     End If
@@ -142,13 +141,13 @@ Partial Public Class Form1
                                     ' for each player.
                                     If InStr(n1, RTB_Temp.Text, vbLf + "ESP to " + TheOne + ": Im sorry " + Answer.ToString + " was not a valid answer") = 0 Then
                                         If InStr(n1, RTB_Temp.Text, vbLf + "ESP to " + TheOne + ": Numbers Accepted - " + Answer.ToString) = 0 Then
-                                            v = Now
+                                            RegsPauseStart = Now
                                             DapiESP(TheOne, "Im sorry " + Answer.ToString + " was not a valid answer", 5000)
-                                            aq = Now
-                                            K = aq.Subtract(v)
+                                            RegsPauseEnd = Now
+                                            K = RegsPauseEnd.Subtract(RegsPauseStart)
                                             Do While K.TotalMilliseconds < interval
-                                                aq = Now
-                                                K = aq.Subtract(v)
+                                                RegsPauseEnd = Now
+                                                K = RegsPauseEnd.Subtract(RegsPauseStart)
                                             Loop
                                         End If
                                     End If
@@ -190,38 +189,38 @@ Partial Public Class Form1
         Dim I As Integer
         GetRegs()
 
-        w = Now
+        CheckPauseStart = Now
         DapiSpeak("Checking everyone already playing has sent in....", 5000)
-        ar = Now
-        Temp = ar.Subtract(w)
+        CheckPauseEnd = Now
+        Temp = CheckPauseEnd.Subtract(CheckPauseStart)
         Do While Temp.TotalMilliseconds < interval
-            ar = Now
-            Temp = ar.Subtract(w)
+            CheckPauseEnd = Now
+            Temp = CheckPauseEnd.Subtract(CheckPauseStart)
         Loop
 
         For I = 0 To ListView1.Items.Count - 1
             If ListView1.Items(I).SubItems(1).Text = "" Then
                 Ok = False
-                w = Now
+                CheckPauseStart = Now
                 DapiSpeak(ListView1.Items(I).SubItems(0).Text, 5000)
-                ar = Now
-                Temp = ar.Subtract(w)
+                CheckPauseEnd = Now
+                Temp = CheckPauseEnd.Subtract(CheckPauseStart)
                 Do While Temp.TotalMilliseconds < interval
-                    ar = Now
-                    Temp = ar.Subtract(w)
+                    CheckPauseEnd = Now
+                    Temp = CheckPauseEnd.Subtract(CheckPauseStart)
                 Loop
             Else
                 ' A player with an answer is still announced if its length does not equal the
                 ' selected length.
                 If ListView1.Items(I).SubItems(1).Text.Length <> NUD_LengthofString.Value Then
                     Ok = False
-                    w = Now
+                    CheckPauseStart = Now
                     DapiSpeak(ListView1.Items(I).SubItems(0).Text + " Incorrect length, please resend", 5000)
-                    ar = Now
-                    Temp = ar.Subtract(w)
+                    CheckPauseEnd = Now
+                    Temp = CheckPauseEnd.Subtract(CheckPauseStart)
                     Do While Temp.TotalMilliseconds < interval
-                        ar = Now
-                        Temp = ar.Subtract(w)
+                        CheckPauseEnd = Now
+                        Temp = CheckPauseEnd.Subtract(CheckPauseStart)
                     Loop
                 End If
             End If

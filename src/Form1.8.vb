@@ -111,23 +111,23 @@ Partial Public Class Form1
             If y = 0 Then
                 If MsgBox("All current Players have been called" + vbLf + _
                      "Do you wish to Reset ?", MsgBoxStyle.YesNo) = vbYes Then
-                    g = Now ' Delay Code Starts
+                    DrawPauseStart = Now ' Delay Code Starts
                     ' Clearing AlreadyWon makes every player eligible again.
                     Array.Clear(AlreadyWon, 0, AlreadyWon.Length)
                     DapiSpeak("Everyone Called, Resetting List", 5000)
                     y = 1
-                    j = Now
-                    TimeDiff = j.Subtract(g)
-                    ' Busy-waits until interval milliseconds have passed since g, so the next
-                    ' spoken line is spaced out. The UI is blocked meanwhile.
+                    PauseMark = Now
+                    TimeDiff = PauseMark.Subtract(DrawPauseStart)
+                    ' Busy-waits until interval milliseconds have passed since DrawPauseStart, so the
+                    ' next spoken line is spaced out. The UI is blocked meanwhile.
                     While TimeDiff.TotalMilliseconds < interval
-                        j = Now
-                        TimeDiff = j.Subtract(g)
+                        PauseMark = Now
+                        TimeDiff = PauseMark.Subtract(DrawPauseStart)
                     End While 'Delay Code Ends
                 End If
             End If
             If y = 1 Then
-                g = Now ' Delay Code Starts
+                DrawPauseStart = Now ' Delay Code Starts
                 DapiSpeak("Drawing a Player at Random...", 5000)
                 ' Random.Next excludes its upper bound, so x is 1 to 9999. This only sets how far
                 ' the walk below goes round the list.
@@ -143,11 +143,11 @@ Partial Public Class Form1
                     If Array.IndexOf(AlreadyWon, ListView1.Items(z).SubItems(0).Text) = -1 _
                     Then y = y + 1
                 End While
-                j = Now
-                TimeDiff = j.Subtract(g)
+                PauseMark = Now
+                TimeDiff = PauseMark.Subtract(DrawPauseStart)
                 While TimeDiff.TotalMilliseconds < interval
-                    j = Now
-                    TimeDiff = j.Subtract(g)
+                    PauseMark = Now
+                    TimeDiff = PauseMark.Subtract(DrawPauseStart)
                 End While 'Delay Code Ends
                 ' The winner goes into the first empty slot of AlreadyWon, so later draws skip
                 ' that player.
@@ -180,28 +180,28 @@ Partial Public Class Form1
         End If
         result = 0
         LogonMessage = " * Mix'n'Match Hoster by Alex Sample " & version_no & " * "
-        h = Now ' Delay Code Starts
+        LogonPauseStart = Now ' Delay Code Starts
         DapiSpeak(LogonMessage, 5000)
-        j = Now
-        TimeDiff = j.Subtract(h)
+        PauseMark = Now
+        TimeDiff = PauseMark.Subtract(LogonPauseStart)
         ' Short waits after each announcement keep the lines apart in chat.
         While TimeDiff.TotalMilliseconds < 250
-            j = Now
-            TimeDiff = j.Subtract(h)
+            PauseMark = Now
+            TimeDiff = PauseMark.Subtract(LogonPauseStart)
         End While 'Delay Code Ends
 
-        h = Now
+        LogonPauseStart = Now
         DapiSpeak("To download the Hoster, please goto" + " http://www.hoster.example", 5000)
-        j = Now
-        TimeDiff = j.Subtract(h)
+        PauseMark = Now
+        TimeDiff = PauseMark.Subtract(LogonPauseStart)
         While TimeDiff.TotalSeconds < 1
-            j = Now
-            TimeDiff = j.Subtract(h)
+            PauseMark = Now
+            TimeDiff = PauseMark.Subtract(LogonPauseStart)
         End While
 
-        h = Now
-        j = Now
-        TimeDiff = j.Subtract(h)
+        LogonPauseStart = Now
+        PauseMark = Now
+        TimeDiff = PauseMark.Subtract(LogonPauseStart)
 
 
         ' Keeps polling until a host name is found, an error is flagged, or 10 seconds have
@@ -213,7 +213,7 @@ Partial Public Class Form1
             Dim Length As Object = New [String](Chr(0), 32678)
             RTB_Temp.Text = DapiGetText(CStr(Length), Len(Length), 5000)
             ' Retries while fewer than 5 characters come back. It stops if VZones goes away or 10
-            ' seconds pass since h, and either sets result = 1.
+            ' seconds pass since LogonPauseStart, and either sets result = 1.
             While RTB_Temp.TextLength < 5 And result = 0
                 'this was hung and it was doing that because of a crash..
                 If Not (DapiIsVZThere()) Then
@@ -222,8 +222,8 @@ Partial Public Class Form1
                 Else
                     RTB_Temp.Text = DapiGetText(CStr(Length), Len(Length), 5000)
                 End If
-                j = Now
-                TimeDiff = j.Subtract(h)
+                PauseMark = Now
+                TimeDiff = PauseMark.Subtract(LogonPauseStart)
                 If TimeDiff.TotalSeconds > 10 Then result = 1
             End While
 
@@ -258,8 +258,8 @@ Partial Public Class Form1
                 End If
             End If
 
-            j = Now
-            TimeDiff = j.Subtract(h)
+            PauseMark = Now
+            TimeDiff = PauseMark.Subtract(LogonPauseStart)
         End While
         'Near the End, we need to Check if Host Name is set.  If not the VZones is probly not running....
         If result = 0 And Not (hostname = "Unknown") Then
@@ -267,13 +267,13 @@ Partial Public Class Form1
             Button_DP.Enabled = True
             Button_SayRoundPoints.Enabled = True
             Button_GameTotal.Enabled = True
-            h = Now ' Delay Code Starts
+            LogonPauseStart = Now ' Delay Code Starts
             DapiSpeak(" * Your host today is " + hostname + " * ", 5000)
-            j = Now
-            TimeDiff = j.Subtract(h)
+            PauseMark = Now
+            TimeDiff = PauseMark.Subtract(LogonPauseStart)
             While TimeDiff.TotalMilliseconds < interval
-                j = Now
-                TimeDiff = j.Subtract(h)
+                PauseMark = Now
+                TimeDiff = PauseMark.Subtract(LogonPauseStart)
             End While 'Delay Code Ends
             ' A recovered game must not start a new round, or the round loaded from backup would
             ' be replaced.
@@ -498,13 +498,13 @@ Partial Public Class Form1
         Array.Clear(RoundNames, 0, RoundNames.Length)
         Array.Clear(RoundPick, 0, RoundPick.Length)
         RTB_TieBreaker.Clear()
-        i = Now
+        TieStartPauseStart = Now
         DapiSpeak("Starting New TieBreaker", 5000)
-        j = Now
-        TimeDiff = j.Subtract(i)
+        PauseMark = Now
+        TimeDiff = PauseMark.Subtract(TieStartPauseStart)
         While TimeDiff.TotalMilliseconds < interval
-            j = Now
-            TimeDiff = j.Subtract(i)
+            PauseMark = Now
+            TimeDiff = PauseMark.Subtract(TieStartPauseStart)
         End While
         Button_GetNumbers.Enabled = True
         GB_TieBreaker.Enabled = True
@@ -513,13 +513,13 @@ Partial Public Class Form1
         ' The tie list is locked while numbers are being collected.
         CheckedListBox1.Enabled = False
         WhoCan(1)
-        i = Now
+        TieStartPauseStart = Now
         DapiSpeak("Please ESP " + hostname + " a Number from 1 to 100 now", 5000)
-        j = Now
-        TimeDiff = j.Subtract(i)
+        PauseMark = Now
+        TimeDiff = PauseMark.Subtract(TieStartPauseStart)
         While TimeDiff.TotalMilliseconds < interval
-            j = Now
-            TimeDiff = j.Subtract(i)
+            PauseMark = Now
+            TimeDiff = PauseMark.Subtract(TieStartPauseStart)
         End While
     End Sub
 #End Region

@@ -117,7 +117,7 @@ Partial Public Class Form1
                             If GetTextPick.GetValue(FirstLine) <> RoundPick.GetValue(ESPlength) Then ' changes (changes ) People's numbers.
 
                                 ' *** START OF DAPI PAUSE CODE ***
-                                j = Now()
+                                PauseMark = Now()
                                 ' The new pick is already held by another player, so the old pick
                                 ' is kept and the player is told so.
                                 If Array.IndexOf(RoundPick, GetTextPick.GetValue(FirstLine)) > -1 Then
@@ -128,21 +128,21 @@ Partial Public Class Form1
                                     DapiESP(NameAvie, "Your Pick has been change to " & RTB_Temp.Text, 5000)
                                 End If
 
-                                ' Busy-waits until interval milliseconds have passed since j, so
-                                ' messages go out no faster than that. The UI thread is held for
-                                ' the whole wait.
-                                ae = Now()
-                                diff = ae.Subtract(j)
+                                ' Busy-waits until interval milliseconds have passed since
+                                ' PauseMark, so messages go out no faster than that. The UI thread
+                                ' is held for the whole wait.
+                                GetPicsPauseEnd = Now()
+                                diff = GetPicsPauseEnd.Subtract(PauseMark)
                                 While diff.TotalMilliseconds < interval
-                                    ae = Now()
-                                    diff = ae.Subtract(j)
+                                    GetPicsPauseEnd = Now()
+                                    diff = GetPicsPauseEnd.Subtract(PauseMark)
                                 End While
                                 ' *** END OF DAPI PAUSE CODE ***
                             End If
                         Else
                             ' ADDS A PICK AND AvieName To Round
                             ' Prevents 2 different people from giving out the same number
-                            j = Now()
+                            PauseMark = Now()
                             ' Picks are unique across the round; a taken number is refused and the
                             ' player must send another.
                             If Array.IndexOf(RoundPick, GetTextPick.GetValue(FirstLine)) > -1 Then
@@ -154,11 +154,11 @@ Partial Public Class Form1
                                 DapiESP(NameAvie, "Your Pick of " & RTB_Temp.Text & " Has been Accepted", 5000)
                             End If
 
-                            ae = Now()
-                            diff = ae.Subtract(j)
+                            GetPicsPauseEnd = Now()
+                            diff = GetPicsPauseEnd.Subtract(PauseMark)
                             While diff.TotalMilliseconds < interval
-                                ae = Now()
-                                diff = ae.Subtract(j)
+                                GetPicsPauseEnd = Now()
+                                diff = GetPicsPauseEnd.Subtract(PauseMark)
                             End While
                         End If
                     End If
@@ -230,13 +230,13 @@ Partial Public Class Form1
         ' Next(1, 101) yields 1 to 100 inclusive, because the upper bound is exclusive.
         NumberPicked = PickANumber.Next(1, 101)
         TB_Temp.Text = NumberPicked
-        k = Now() ' triggers k = now to new time
+        TiePickPauseStart = Now() ' triggers TiePickPauseStart = now to new time
         DapiSpeak("The Host picks " & TB_Temp.Text, 5000)
-        af = Now()
-        diff = af.Subtract(k)
+        TiePickPauseEnd = Now()
+        diff = TiePickPauseEnd.Subtract(TiePickPauseStart)
         While diff.TotalMilliseconds < interval
-            af = Now()
-            diff = af.Subtract(k)
+            TiePickPauseEnd = Now()
+            diff = TiePickPauseEnd.Subtract(TiePickPauseStart)
         End While
 
         PicAvie = 0
@@ -270,7 +270,7 @@ Partial Public Class Form1
                 RTB_Temp.Text = GetTextPick.GetValue(PicAvie)
 
                 ' *** START OF DAPI PAUSE CODE ***
-                k = Now()
+                TiePickPauseStart = Now()
 
                 ' A distance of 0 means the guess matched the host's number.
                 If GetTextPick.GetValue(PicAvie) = 0 Then
@@ -281,11 +281,11 @@ Partial Public Class Form1
                     DapiSpeak(tempStr, 5000)
                 End If
 
-                af = Now()
-                diff = af.Subtract(k)
+                TiePickPauseEnd = Now()
+                diff = TiePickPauseEnd.Subtract(TiePickPauseStart)
                 While diff.TotalMilliseconds < interval
-                    af = Now()
-                    diff = af.Subtract(k)
+                    TiePickPauseEnd = Now()
+                    diff = TiePickPauseEnd.Subtract(TiePickPauseStart)
                 End While
 
                 ' *** END OF DAPI PAUSE CODE ***
@@ -295,13 +295,13 @@ Partial Public Class Form1
         Loop
         ' CODE TO PRINT OUT END OF LIST AND ENABLE GUI
 
-        k = Now()
+        TiePickPauseStart = Now()
         DapiSpeak(" ++ End of List ++ ", 5000)
-        af = Now()
-        diff = af.Subtract(k)
+        TiePickPauseEnd = Now()
+        diff = TiePickPauseEnd.Subtract(TiePickPauseStart)
         While diff.TotalMilliseconds < interval
-            af = Now()
-            diff = af.Subtract(k)
+            TiePickPauseEnd = Now()
+            diff = TiePickPauseEnd.Subtract(TiePickPauseStart)
         End While
 
         GB_TieBreaker.Enabled = True
@@ -334,54 +334,54 @@ Partial Public Class Form1
 
         ' Outputs Who can answer
         If CheckedListBox1.CheckedItems.Count > 0 Then
-            l = Now()
+            WhoCanPauseStart = Now()
             tempStr = "Only The Following People May Answer"
             DapiSpeak(tempStr, 5000)
-            ag = Now()
-            diff = ag.Subtract(l)
+            WhoCanPauseEnd = Now()
+            diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
             While diff.TotalMilliseconds < interval
-                ag = Now()
-                diff = ag.Subtract(l)
+                WhoCanPauseEnd = Now()
+                diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
             End While
 
             While EspLength < CheckedListBox1.Items.Count
 
                 If CheckedListBox1.GetItemCheckState(EspLength) = CheckState.Checked Then
-                    l = Now()
+                    WhoCanPauseStart = Now()
                     tempStr = ReturnAvieName(CheckedListBox1.Items(EspLength))
                     DapiSpeak(tempStr, 5000)
-                    ag = Now()
+                    WhoCanPauseEnd = Now()
 
-                    diff = ag.Subtract(l)
+                    diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
                     While diff.TotalMilliseconds < interval
-                        ag = Now()
-                        diff = ag.Subtract(l)
+                        WhoCanPauseEnd = Now()
+                        diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
                     End While
 
                     ' *** END OF DAPI PAUSE CODE ***
                 End If
                 EspLength = EspLength + 1
             End While
-            l = Now()
+            WhoCanPauseStart = Now()
             If EndList = 0 Then
                 tempStr = " ++ End Of List ++ "
                 DapiSpeak(tempStr, 5000)
             End If
-            ag = Now()
-            diff = ag.Subtract(l)
+            WhoCanPauseEnd = Now()
+            diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
             While diff.TotalMilliseconds < interval
-                ag = Now()
-                diff = ag.Subtract(l)
+                WhoCanPauseEnd = Now()
+                diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
             End While
         Else
-            l = Now()
+            WhoCanPauseStart = Now()
             tempStr = "Everyone May Answer"
             DapiSpeak(tempStr, 5000)
-            ag = Now()
-            diff = ag.Subtract(l)
+            WhoCanPauseEnd = Now()
+            diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
             While diff.TotalMilliseconds < interval
-                ag = Now()
-                diff = ag.Subtract(l)
+                WhoCanPauseEnd = Now()
+                diff = WhoCanPauseEnd.Subtract(WhoCanPauseStart)
             End While
         End If
         GB_TieBreaker.Enabled = True
@@ -398,16 +398,16 @@ Partial Public Class Form1
         Dim Check As Integer
 
         If CheckedListBox1.CheckedItems.Count > 0 Then
-            m = Now()
+            NeedsToAnswerPauseStart = Now()
             Dim diff As TimeSpan
             Dim tempStr As String
             tempStr = "Checking Who Still needs to Send in a Number"
             DapiSpeak(tempStr, 5000)
-            ah = Now()
-            diff = ah.Subtract(m)
+            NeedsToAnswerPauseEnd = Now()
+            diff = NeedsToAnswerPauseEnd.Subtract(NeedsToAnswerPauseStart)
             While diff.TotalMilliseconds < interval
-                ah = Now()
-                diff = ah.Subtract(m)
+                NeedsToAnswerPauseEnd = Now()
+                diff = NeedsToAnswerPauseEnd.Subtract(NeedsToAnswerPauseStart)
             End While
             Dim tempdummy As String
 
@@ -417,14 +417,14 @@ Partial Public Class Form1
                     If Array.IndexOf(RoundNames, tempdummy) = -1 Then
                         Check = 1
 
-                        m = Now()
+                        NeedsToAnswerPauseStart = Now()
                         tempStr = ReturnAvieName(CheckedListBox1.Items(EspLength))
                         DapiSpeak(tempStr, 5000)
-                        ah = Now()
-                        diff = ah.Subtract(m)
+                        NeedsToAnswerPauseEnd = Now()
+                        diff = NeedsToAnswerPauseEnd.Subtract(NeedsToAnswerPauseStart)
                         While diff.TotalMilliseconds < interval
-                            ah = Now()
-                            diff = ah.Subtract(m)
+                            NeedsToAnswerPauseEnd = Now()
+                            diff = NeedsToAnswerPauseEnd.Subtract(NeedsToAnswerPauseStart)
                         End While
 
                     End If
@@ -433,7 +433,7 @@ Partial Public Class Form1
             Loop
 
             ' *** END OF DAPI PAUSE CODE ***
-            m = Now()
+            NeedsToAnswerPauseStart = Now()
             If Check > 0 Then
                 tempStr = " ++ End Of List ++ "
                 DapiSpeak(tempStr, 5000)
@@ -441,11 +441,11 @@ Partial Public Class Form1
                 tempStr = "Everyone has Sent in a Number"
                 DapiSpeak(tempStr, 5000)
             End If
-            ah = Now()
-            diff = ah.Subtract(m)
+            NeedsToAnswerPauseEnd = Now()
+            diff = NeedsToAnswerPauseEnd.Subtract(NeedsToAnswerPauseStart)
             While diff.TotalMilliseconds < interval
-                ah = Now()
-                diff = ah.Subtract(m)
+                NeedsToAnswerPauseEnd = Now()
+                diff = NeedsToAnswerPauseEnd.Subtract(NeedsToAnswerPauseStart)
             End While
 
         Else : MsgBox("No Selected Avatars - Everyone can answer") ' Everyone an ansewr
@@ -491,18 +491,18 @@ Partial Public Class Form1
                     If Array.IndexOf(RoundNames, tempdummy) = -1 Then
                         Check = 1
 
-                        n = Now()
+                        ReminderPauseStart = Now()
 
                         Dim diff As TimeSpan
                         Dim tempdummy2 As String
                         tempdummy = ReturnAvieName(CheckedListBox1.Items(EspLength))
                         tempdummy2 = "TieBreaker - Please ESP me a Number between 1 & 100"
                         DapiESP(tempdummy, tempdummy2, 5000)
-                        ai = Now()
-                        diff = ai.Subtract(n)
+                        ReminderPauseEnd = Now()
+                        diff = ReminderPauseEnd.Subtract(ReminderPauseStart)
                         While diff.TotalMilliseconds < interval
-                            ai = Now()
-                            diff = ai.Subtract(n)
+                            ReminderPauseEnd = Now()
+                            diff = ReminderPauseEnd.Subtract(ReminderPauseStart)
                         End While
                     End If
                 End If
@@ -538,16 +538,16 @@ Partial Public Class Form1
         Dim tempdummy As String
 
         If CheckedListBox1.CheckedItems.Count > 0 Then
-            o = Now()
+            AutoFillPauseStart = Now()
             Dim diff As TimeSpan
             Dim TempStr As String
             TempStr = "Checking Who Hasn't Sent in a Number & AutoGenerating"
             DapiSpeak(TempStr, 5000)
-            aj = Now()
-            diff = aj.Subtract(o)
+            AutoFillPauseEnd = Now()
+            diff = AutoFillPauseEnd.Subtract(AutoFillPauseStart)
             While diff.TotalMilliseconds < interval
-                aj = Now()
-                diff = aj.Subtract(o)
+                AutoFillPauseEnd = Now()
+                diff = AutoFillPauseEnd.Subtract(AutoFillPauseStart)
             End While
 
             While EspLength < CheckedListBox1.Items.Count
@@ -556,24 +556,24 @@ Partial Public Class Form1
                     If Array.IndexOf(RoundNames, tempdummy) = -1 Then
                         Check = 1
 
-                        o = Now()
+                        AutoFillPauseStart = Now()
                         AutoGenPic(tempdummy)
 
                         TempStr = tempdummy & " Has not answered and a Number has been randomly picked for them"
                         DapiSpeak(TempStr, 5000)
 
-                        aj = Now()
-                        diff = aj.Subtract(o)
+                        AutoFillPauseEnd = Now()
+                        diff = AutoFillPauseEnd.Subtract(AutoFillPauseStart)
                         While diff.TotalMilliseconds < interval
-                            aj = Now()
-                            diff = aj.Subtract(o)
+                            AutoFillPauseEnd = Now()
+                            diff = AutoFillPauseEnd.Subtract(AutoFillPauseStart)
                         End While
                     End If
                 End If
 
                 EspLength = EspLength + 1
             End While
-            o = Now()
+            AutoFillPauseStart = Now()
             If Check > 0 Then
                 TempStr = " ++ End Of List ++ "
                 DapiSpeak(TempStr, 5000)
@@ -581,11 +581,11 @@ Partial Public Class Form1
                 DapiSpeak(TempStr, 5000)
             End If
 
-            aj = Now()
-            diff = aj.Subtract(o)
+            AutoFillPauseEnd = Now()
+            diff = AutoFillPauseEnd.Subtract(AutoFillPauseStart)
             While diff.TotalMilliseconds < interval
-                aj = Now()
-                diff = aj.Subtract(o)
+                AutoFillPauseEnd = Now()
+                diff = AutoFillPauseEnd.Subtract(AutoFillPauseStart)
             End While
 
         Else : MsgBox("No Selected Avatars - Everyone can answer")
