@@ -1,4 +1,4 @@
-''' <summary>Jobs 2 to 8: a round from Start to the host's pick, played by whispers in the chat file.</summary>
+''' <summary>A round from Start to the host's pick, played by whispers in the chat file.</summary>
 Public Class GameTests
     Inherits FormTest
 

@@ -1,4 +1,4 @@
-''' <summary>Job 15: the macro buttons and the macro editor, kept in MixnMatchHost.file.</summary>
+''' <summary>The macro buttons and the macro editor, kept in MixnMatchHost.file.</summary>
 Public Class MacroTests
     Inherits FormTest
 

@@ -1,4 +1,4 @@
-''' <summary>Jobs 11, 16 and 19: listing the players, drawing a prize, deleting a player.</summary>
+''' <summary>Listing the players, drawing a prize, deleting a player.</summary>
 Public Class PlayersTests
     Inherits FormTest
 

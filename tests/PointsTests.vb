@@ -1,4 +1,4 @@
-''' <summary>Jobs 10, 12, 13 and 14: the points tables, changed, moved, said, saved and loaded.</summary>
+''' <summary>The points tables, changed, moved, said, saved and loaded.</summary>
 Public Class PointsTests
     Inherits FormTest
 

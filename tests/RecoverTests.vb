@@ -1,4 +1,4 @@
-''' <summary>Job 9: File > Recover brings back a game after the program was closed.</summary>
+''' <summary>File > Recover brings back a game after the program was closed.</summary>
 Public Class RecoverTests
     Inherits FormTest
 

@@ -1,4 +1,4 @@
-''' <summary>Job 18: settings, written to MixnMatchHost.hsf and read at the next start.</summary>
+''' <summary>Settings, written to MixnMatchHost.hsf and read at the next start.</summary>
 Public Class SettingsTests
     Inherits FormTest
 

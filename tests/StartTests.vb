@@ -1,4 +1,4 @@
-''' <summary>Jobs 1, 20 and 21: start the program, About, Exit.</summary>
+''' <summary>Start the program, About, Exit.</summary>
 Public Class StartTests
     Inherits FormTest
 

@@ -1,4 +1,4 @@
-''' <summary>Job 17: the tie breaker, picks 1 to 100 collected by whisper.</summary>
+''' <summary>The tie breaker, picks 1 to 100 collected by whisper.</summary>
 Public Class TieBreakerTests
     Inherits FormTest
 
