@@ -9,7 +9,7 @@ Partial Public Class Form1
         Dim TestReturn As Integer
         TestString = MacroArray.GetValue(MacroNo)
         ' A leading double quote is left out of the tooltip.
-        If Mid(TestString, 1, 1) = Chr(&H22) Then TestString = Mid(TestString, 2)
+        If Mid(TestString, 1, 1) = Chr(34) Then TestString = Mid(TestString, 2)
         TestReturn = InStr(TestString, vbLf)
 
         ' The tooltip is the first line of the macro, cut to 30 characters. For "Hello\nWorld" the
@@ -210,8 +210,8 @@ Partial Public Class Form1
             RTB_Temp.Clear()
             ' This buffer and its length are what DapiGetText is passed when it reads the chat
             ' text.
-            Dim Length As Object = New [String](Chr(0), 32678)
-            RTB_Temp.Text = DapiGetText(CStr(Length), Len(Length), 5000)
+            Dim TextBuffer As Object = New String(Chr(0), 32678)
+            RTB_Temp.Text = DapiGetText(CStr(TextBuffer), Len(TextBuffer), 5000)
             ' Retries while fewer than 5 characters come back. It stops if VZones goes away or 10
             ' seconds pass since LogonPauseStart, and either sets result = 1.
             While RTB_Temp.TextLength < 5 And result = 0
@@ -220,7 +220,7 @@ Partial Public Class Form1
                     MsgBox("VZones is not running")
                     result = 1
                 Else
-                    RTB_Temp.Text = DapiGetText(CStr(Length), Len(Length), 5000)
+                    RTB_Temp.Text = DapiGetText(CStr(TextBuffer), Len(TextBuffer), 5000)
                 End If
                 PauseMark = Now
                 TimeDiff = PauseMark.Subtract(LogonPauseStart)
@@ -473,8 +473,8 @@ Partial Public Class Form1
             ' Empty slots are skipped. Each entry is listed as TBArray2 value, then " - ", then
             ' TBArray value.
             If Not (TBArray(TBAN).GetValue(TBIndex) = Nothing) Then
-                Dim Yo As String = TBArray2(TBAN).GetValue(TBIndex)
-                CheckedListBox1.Items.Add(Yo + " - " + TBArray(TBAN).GetValue(TBIndex))
+                Dim PointsText As String = TBArray2(TBAN).GetValue(TBIndex)
+                CheckedListBox1.Items.Add(PointsText + " - " + TBArray(TBAN).GetValue(TBIndex))
             End If
             TBIndex = TBIndex + 1
         End While

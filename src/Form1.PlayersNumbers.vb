@@ -24,8 +24,8 @@ Partial Public Class Form1
         Else
             RTB_Temp.Clear()
 
-            Dim BufLen = New String(vbNullChar, 32678)
-            RTB_Temp.Text = DapiGetText(BufLen, Len(BufLen), 5000)
+            Dim TextBuffer = New String(vbNullChar, 32678)
+            RTB_Temp.Text = DapiGetText(TextBuffer, Len(TextBuffer), 5000)
 
             ' Fewer than 5 characters is treated as a failed grab, and no messages are processed.
             If RTB_Temp.TextLength < 5 Then

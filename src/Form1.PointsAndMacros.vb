@@ -397,7 +397,7 @@ Partial Public Class Form1
                 Else
                     ' find holdeer in day array 
                     getpos = (Array.IndexOf(myarrday, Nothing))
-                    myarrday.SetValue((tb_pointsmanual.Text), getpos)
+                    myarrday.SetValue(tb_pointsmanual.Text, getpos)
                     ' get the point value 
                     getvalue = (myarround2.GetValue(i))
                     myarrday2.SetValue(getvalue, getpos) ' puts point value back into day array 
@@ -451,7 +451,7 @@ skip:
                     ReDim Preserve myarrday2(myarrday2.Length + 5)
                     getpos = (Array.IndexOf(myarrday, Nothing))
                 End If
-                myarrday.SetValue((tb_pointsmanual.Text), getpos)
+                myarrday.SetValue(tb_pointsmanual.Text, getpos)
                 ' get the point value 
                 getvalue = (myarround2.GetValue(i))
                 myarrday2.SetValue(getvalue, getpos) ' puts point value back into day array 
@@ -512,7 +512,7 @@ skip:
                 Else
                     ' find holdeer in month array 
                     getpos = (Array.IndexOf(myarrmonth, Nothing))
-                    myarrmonth.SetValue((tb_pointsmanual.Text), getpos)
+                    myarrmonth.SetValue(tb_pointsmanual.Text, getpos)
                     ' get the point value 
                     currentvalue = (myarrday2.GetValue(i))
                     myarrmonth2.SetValue(currentvalue, getpos) ' puts point value into month array 

@@ -15,15 +15,15 @@ Partial Public Class Form1
         recoverpath = CurDir()
         ' This is the default text speed. A saved settings file overrides it.
         delay_num.SelectedIndex = 3
-        If File.Exists((recoverpath + "\MixnMatchHost.file")) = True Then
-            LoadMacrosFromfile((recoverpath + "\MixnMatchHost.file"))
+        If File.Exists(recoverpath + "\MixnMatchHost.file") = True Then
+            LoadMacrosFromfile(recoverpath + "\MixnMatchHost.file")
         Else
             ' If there is no macro file, one is written from the current state and then read back,
             ' so loading always has a file to work from.
-            SaveMacrostofile((recoverpath + "\MixnMatchHost.file"))
-            LoadMacrosFromfile((recoverpath + "\MixnMatchHost.file"))
+            SaveMacrostofile(recoverpath + "\MixnMatchHost.file")
+            LoadMacrosFromfile(recoverpath + "\MixnMatchHost.file")
         End If
-        If File.Exists((recoverpath + "\MixnMatchHost.hsf")) = True Then
+        If File.Exists(recoverpath + "\MixnMatchHost.hsf") = True Then
             LoadSettings()
         Else
             NormalDisplay()
@@ -363,7 +363,7 @@ Partial Public Class Form1
         ShowPointsMonth()
         ' Every re-sort also saves the points file, so each manual change is persisted
         ' immediately.
-        savePointsfile((recoverpath + "\MixnMatchHost.hps"))
+        savePointsfile(recoverpath + "\MixnMatchHost.hps")
 
     End Function
 

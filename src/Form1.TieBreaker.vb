@@ -638,7 +638,7 @@ Partial Public Class Form1
 
         For RowNum = 0 To ListView1.Items.Count - 1
             For ColNum = 1 To ListView1.Columns.Count - 1
-                RTB_FileTemp.AppendText((ListView1.Items.Item(RowNum).SubItems(ColNum).Text()) + ",")
+                RTB_FileTemp.AppendText(ListView1.Items.Item(RowNum).SubItems(ColNum).Text() + ",")
             Next
             RTB_FileTemp.AppendText(ListView1.Items.Item(RowNum).SubItems(0).Text() + vbLf)
         Next
